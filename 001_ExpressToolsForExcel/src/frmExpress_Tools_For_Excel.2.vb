@@ -119,11 +119,11 @@ Partial Public Class frmExpress_Tools_For_Excel
     ''' Re-reads the sheet bounds on focus, since the user may have edited or switched sheets in
     ''' Excel while the form was inactive.
     ''' </summary>
-    Private Sub tabAction_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tabAction_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabAction.GotFocus
         tabAction_Changed(Nothing, Nothing)
     End Sub
 
-    Private Sub tabAction_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tabAction_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabAction.SelectedIndexChanged
 
         ' Nothing below runs unless Excel is running. In that case the row and column totals keep
         ' their previous values.
@@ -269,7 +269,7 @@ Partial Public Class frmExpress_Tools_For_Excel
 
     End Sub
 
-    Private Sub btnList_Sheets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnList_Sheets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnList_Sheets.Click
 
         ' Unlike tab changes, actions stop with a message when Excel is not running.
         If m_cExcel.ConnectToExcel(True, True, True, True) <> Base.clsExcel.EXCEL_CONNECTED_ENUM.EXCEL_IS_RUNNING Then
@@ -291,7 +291,7 @@ Partial Public Class frmExpress_Tools_For_Excel
 
     End Sub
 
-    Private Sub btnSingle_BarCode_CopyToClipboard_Click(sender As Object, e As EventArgs)
+    Private Sub btnSingle_BarCode_CopyToClipboard_Click(sender As Object, e As EventArgs) Handles btnSingle_BarCode_CopyToClipboard.Click
 
         ' An empty type text means no barcode can be built, so the user is told instead of getting
         ' an empty clipboard.
@@ -309,7 +309,7 @@ Partial Public Class frmExpress_Tools_For_Excel
 
     End Sub
 
-    Private Sub txtSingle_BarCode_Text_to_encode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtSingle_BarCode_Text_to_encode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSingle_BarCode_Text_to_encode.TextChanged
         Dim bmp As Bitmap = Single_BarCode_GetBarCodeBitmap()
         If Not bmp Is Nothing Then
             picSingle_BarCode.Image = bmp
@@ -349,7 +349,7 @@ Partial Public Class frmExpress_Tools_For_Excel
 
     End Function
 
-    Private Sub Delete_Empty_Cells__btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Delete_Empty_Cells__btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Delete_Empty_Cells__btnStart.Click
 
         Dim sFinished As String = String.Empty
 
@@ -466,5 +466,151 @@ Partial Public Class frmExpress_Tools_For_Excel
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' The status label back to its resting text and colours, and the default cursor.
+    ''' </summary>
+    Private Sub ResetInterface()
+        ToolStripStatusLabel1.Text = "Ready"
+        ToolStripStatusLabel1.ForeColor = System.Drawing.SystemColors.ControlText
+        ToolStripStatusLabel1.BackColor = System.Drawing.SystemColors.Control
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub Set_Batch_Print__UserDGV1_Drag_and_Drop1()
+        If dtBatchFiles Is Nothing Then
+            dtBatchFiles = New DataTable
+            dtBatchFiles.Columns.Add("File_Path")
+        End If
+        Batch_Print__UserDGV1_Drag_and_Drop.DataGridView1.DataSource = dtBatchFiles
+    End Sub
+
+    ''' <summary>
+    ''' Fills the Edit Cell page from the active cell: its value, its number of characters and its
+    ''' number format.
+    ''' </summary>
+    Private Sub Edit_Cell__Load()
+        Try
+            Dim oCell As Object = m_cExcel.ExcelApp.ActiveCell
+            Edit_Cell__txtExisting_Cell_Value.Text = CStr(oCell.Value)
+            Edit_Cell__txtCell_Value.Text = Edit_Cell__txtExisting_Cell_Value.Text
+            Edit_Cell__lblExisting_Number_of_Characters.Text = Edit_Cell__txtExisting_Cell_Value.Text.Length.ToString
+            Edit_Cell__lblNew_Number_of_Characters.Text = Edit_Cell__txtCell_Value.Text.Length.ToString
+            Edit_Cell__lblCell_Format.Text = CStr(oCell.NumberFormat)
+        Catch ex As Exception
+            FormatErrorText(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sets the range that Number of Characters works on to the cells of the checked scope, up to
+    ''' the bounds that the tab change read, and shows how many they are.
+    ''' </summary>
+    Private Sub radAllCellsinCurrentSheet_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radNumber_of_Characters__Selection.CheckedChanged, radNumber_of_Characters__Current_Row.CheckedChanged, radNumber_of_Characters__Current_Column.CheckedChanged, radNumber_of_Characters__All_Cells_in_Current_Sheet.CheckedChanged
+        If m_cExcel.ExcelApp Is Nothing Then Exit Sub
+        Try
+            Dim oSheet As Object = m_cExcel.ExcelApp.ActiveSheet
+            Dim oCell As Object = m_cExcel.ExcelApp.ActiveCell
+            If radNumber_of_Characters__Selection.Checked = True Then
+                m_oNumber_of_Characters__SelectionRange = m_cExcel.ExcelApp.Selection
+            ElseIf radNumber_of_Characters__Current_Row.Checked = True Then
+                m_oNumber_of_Characters__SelectionRange = oSheet.Range(oSheet.Cells(oCell.Row, 1), oSheet.Cells(oCell.Row, m_iTotalColumns))
+            ElseIf radNumber_of_Characters__Current_Column.Checked = True Then
+                m_oNumber_of_Characters__SelectionRange = oSheet.Range(oSheet.Cells(1, oCell.Column), oSheet.Cells(m_iTotalRows, oCell.Column))
+            Else
+                m_oNumber_of_Characters__SelectionRange = oSheet.Range(oSheet.Cells(1, 1), oSheet.Cells(m_iTotalRows, m_iTotalColumns))
+            End If
+            lblNumber_of_Characters__Number_of_cells.Text = "Number of cells to search: " & m_oNumber_of_Characters__SelectionRange.Count
+        Catch ex As Exception
+            FormatErrorText(ex)
+        End Try
+    End Sub
+
+    Private Function DeleteCurrentColumn() As Int32
+        Return DeleteEmptyRowsOrColumns(False, True, False)
+    End Function
+
+    Private Function DeleteAllRows() As Int32
+        Return DeleteEmptyRowsOrColumns(True, False, False)
+    End Function
+
+    Private Function DeleteAllColumns() As Int32
+        Return DeleteEmptyRowsOrColumns(False, False, False)
+    End Function
+
+    Private Function DeleteAllRowsStartingFromCurrent() As Int32
+        Return DeleteEmptyRowsOrColumns(True, False, True)
+    End Function
+
+    Private Function DeleteAllColumnsStartingFromCurrent() As Int32
+        Return DeleteEmptyRowsOrColumns(False, False, True)
+    End Function
+
+    ''' <summary>
+    ''' Deletes the empty rows (bRows) or columns of the active sheet: the selection's first one only
+    ''' (bCurrentOnly), or those from the last one of the bounds that the tab change read up to the
+    ''' selection's (bFromCurrent) or to the first. Working from the last one up, a deletion shifts
+    ''' none that is still to be checked. Returns the number deleted, 0 for a protected sheet or an
+    ''' error, as DeleteCurrentRow does.
+    ''' </summary>
+    Private Function DeleteEmptyRowsOrColumns(ByVal bRows As Boolean, ByVal bCurrentOnly As Boolean, ByVal bFromCurrent As Boolean) As Int32
+
+        Try
+            If m_cExcel.ExcelApp.ActiveSheet Is Nothing Then
+                Return 0
+            End If
+
+            If m_cExcel.ExcelApp.ActiveSheet.ProtectContents = True Then
+                MsgBox("This sheet is protected. To remove protection use Unprotect Sheet command from Tools menu, Protection submenu.")
+                Return 0
+            Else
+                m_cExcel.ExcelApp.ActiveSheet.UsedRange()
+            End If
+
+            m_cExcel.ExcelApp.ScreenUpdating = False
+            m_cExcel.ExcelApp.Calculation = -4135
+
+            Dim sSheetName As String = m_cExcel.ExcelApp.ActiveSheet.Name.ToString
+            Dim iCurrent As Int32 = CInt(If(bRows, m_cExcel.ExcelApp.Selection.Row, m_cExcel.ExcelApp.Selection.Column))
+            Dim iFirst As Int32 = If(bCurrentOnly Or bFromCurrent, iCurrent, 1)
+            Dim iLast As Int32 = If(bCurrentOnly, iCurrent, If(bRows, m_iTotalRows, m_iTotalColumns))
+            Dim iDeleted As Int32 = 0
+
+            For iLoop As Int32 = iLast To iFirst Step -1
+                If bRows AndAlso RowHasAllCellsEmpty(iLoop) Then
+                    DeleteRow(sSheetName, iLoop)
+                    iDeleted += 1
+                ElseIf Not bRows AndAlso ColumnHasAllCellsEmpty(iLoop) Then
+                    DeleteColumn(sSheetName, iLoop)
+                    iDeleted += 1
+                End If
+            Next
+
+            Return iDeleted
+        Catch ex As Exception
+            FormatErrorText(ex)
+            Return 0
+        Finally
+            m_cExcel.ExcelApp.ScreenUpdating = True
+            m_cExcel.ExcelApp.Calculation = -4105
+        End Try
+
+    End Function
+
+    Private Function RowHasAllCellsEmpty(ByVal iRow As Int32) As Boolean
+        Return m_cExcel.ExcelApp.ActiveSheet.Rows(iRow).Find("*", LookIn:=-4123, LookAt:=1) Is Nothing
+    End Function
+
+    Private Function ColumnHasAllCellsEmpty(ByVal iColumn As Int32) As Boolean
+        Return m_cExcel.ExcelApp.ActiveSheet.Columns(iColumn).Find("*", LookIn:=-4123, LookAt:=1) Is Nothing
+    End Function
+
+    Private Sub DeleteRow(ByVal sSheetName As String, ByVal iRow As Int32)
+        m_cExcel.oMyWorkBook.Sheets(sSheetName).Rows(iRow).Delete()
+    End Sub
+
+    Private Sub DeleteColumn(ByVal sSheetName As String, ByVal iColumn As Int32)
+        m_cExcel.oMyWorkBook.Sheets(sSheetName).Columns(iColumn).Delete()
+    End Sub
 
 End Class

@@ -237,6 +237,37 @@ Partial Public Class frmExpress_Tools_For_Excel
         Return sPrefix & sIntegerPart & IIf(sDecimalPart = "", "", ".").ToString & sDecimalPart
 
     End Function
+    ''' <summary>
+    ''' Renames the active sheet with the next available integer number, in the place that the checked
+    ''' radio button names: replacing the name, after its text, or before it.
+    ''' </summary>
+    Private Sub Name_Sheet__btnNext_available_integer_number_of_double_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Name_Sheet__btnNext_available_integer_number_of_double.Click
+
+        If m_cExcel.ConnectToExcel(True, True, True, True) <> Base.clsExcel.EXCEL_CONNECTED_ENUM.EXCEL_IS_RUNNING Then
+            MsgBox("Excel is not running! Open an Excel file and try again.")
+            Exit Sub
+        End If
+
+        Try
+            Dim sCurrentName As String = m_cExcel.ExcelApp.ActiveSheet.Name.ToString
+            If Name_Sheet__radNextAvailableIntDouReplace_current_name.Checked = True Then
+                m_cExcel.ExcelApp.ActiveSheet.Name = Next_ava_int_part_of_a_double(sCurrentName)
+            ElseIf Name_Sheet__radNextAvailableIntDouAdd_as_a_suffix.Checked = True Then
+                m_cExcel.ExcelApp.ActiveSheet.Name = Next_ava_int_part_of_a_double_As_a_suffix(sCurrentName)
+            ElseIf Name_Sheet__radNextAvailableIntDouAdd_as_a_prefix.Checked = True Then
+                Dim sPrefix As String = ""
+                Dim sIntegerPart As String = ""
+                Dim sDecimalPart As String = ""
+                GetNumberFromStringPrefix(sCurrentName, sPrefix, sIntegerPart, sDecimalPart)
+                sIntegerPart = "0"
+                m_cExcel.ExcelApp.ActiveSheet.Name = FindUniqueSheetNameDoubleRecursive_As_a_prefix(sCurrentName, sPrefix, sIntegerPart, sDecimalPart)
+            End If
+        Catch ex As Exception
+            clsError.FormatErrorText(ex)
+        End Try
+
+    End Sub
+
     Private Sub Name_Sheet__btnNext_available_integer_number_ClickFUTURE(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 

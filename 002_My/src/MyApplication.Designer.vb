@@ -18,7 +18,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.File_Search_Report.frmFile_Search_Report
+            Me.MainForm = New Global.Express_Tools_For_Excel.frmExpress_Tools_For_Excel
         End Sub
     End Class
 End Namespace

@@ -115,7 +115,7 @@ namespace IoTIoP.Publish
             try
             {
                 // read settings from the library's config file
-                XDocument nXDocument = XDocument.Load(Path.GetDirectoryName(Assembly.GetCallingAssembly().CodeBase) + @"\" + "IoTIoP.Publish.dll.config");
+                XDocument nXDocument = XDocument.Load(Path.GetDirectoryName(Assembly.GetCallingAssembly().Location) + @"\" + "IoTIoP.Publish.dll.config");
                 // Settings are read from the file only while PublishURL is empty; once set, later
                 // calls keep the cached URL, Account and License even if the file changes.
                 if (string.IsNullOrEmpty(GeneralFunctions.PublishURL))

@@ -33,7 +33,7 @@ Public Class clsSQLite_Local
             End If
         Catch ex As Exception
             If Base.clsError.FormatErrorText(ex, "") Then
-                End
+                Environment.Exit(0)
             End If
         End Try
     End Sub
@@ -65,7 +65,7 @@ Public Class clsSQLite_Local
             End If
         Catch ex As Exception
             If Base.clsError.FormatErrorText(ex, "") Then
-                End
+                Environment.Exit(0)
             End If
         End Try
     End Sub
@@ -93,7 +93,7 @@ Public Class clsSQLite_Local
             End If
         Catch ex As Exception
             If Base.clsError.FormatErrorText(ex, "") Then
-                End
+                Environment.Exit(0)
             End If
         End Try
     End Sub
