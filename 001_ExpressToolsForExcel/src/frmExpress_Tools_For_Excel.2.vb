@@ -140,9 +140,9 @@ Partial Public Class frmExpress_Tools_For_Excel
                         m_cExcel.ExcelApp.ActiveSheet.UsedRange()
 
                         If m_cExcel.ExcelApp.ActiveSheet.ProtectContents = True Then
-                            'Sheet is protected
-                            m_iTotalRows = m_cExcel.ExcelApp.ActiveSheet.Cells.Find("*", After:=m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1), LookIn:=-4123, LookAt:=1, SearchDirection:=2, SearchOrder:=1).Row
-                            m_iTotalColumns = m_cExcel.ExcelApp.ActiveSheet.Cells.Find("*", After:=m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1), LookIn:=-4123, LookAt:=1, SearchDirection:=2, SearchOrder:=2).Column
+                            'Sheet is protected; on an empty one nothing is found and A1 is the last cell
+                            m_iTotalRows = If(m_cExcel.ExcelApp.ActiveSheet.Cells.Find("*", After:=m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1), LookIn:=-4123, LookAt:=1, SearchDirection:=2, SearchOrder:=1), m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1)).Row
+                            m_iTotalColumns = If(m_cExcel.ExcelApp.ActiveSheet.Cells.Find("*", After:=m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1), LookIn:=-4123, LookAt:=1, SearchDirection:=2, SearchOrder:=2), m_cExcel.ExcelApp.ActiveSheet.Cells(1, 1)).Column
                         Else
                             ' SpecialCells(11) is the last cell of the active sheet. Its row and
                             ' column are the lower right bound that later steps use as the sheet
@@ -305,12 +305,14 @@ Partial Public Class frmExpress_Tools_For_Excel
             ' Nothing is put on the clipboard when no image could be made. The error label already
             ' explains why.
             My.Computer.Clipboard.SetImage(bmp)
+            bmp.Dispose()
         End If
 
     End Sub
 
     Private Sub txtSingle_BarCode_Text_to_encode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSingle_BarCode_Text_to_encode.TextChanged
         Dim bmp As Bitmap = Single_BarCode_GetBarCodeBitmap()
+        If picSingle_BarCode.Image IsNot Nothing Then picSingle_BarCode.Image.Dispose()
         If Not bmp Is Nothing Then
             picSingle_BarCode.Image = bmp
         Else
@@ -335,6 +337,7 @@ Partial Public Class frmExpress_Tools_For_Excel
                 ' Returns a new Bitmap built from the writer's output instead of the writer's own
                 ' object.
                 Dim bmp As New Bitmap(codeBitmap)
+                codeBitmap.Dispose()
                 lblBarCodes_Error.Text = ""
                 Return bmp
             Else
@@ -416,6 +419,7 @@ Partial Public Class frmExpress_Tools_For_Excel
     ''' </summary>
     Private Function DeleteCurrentRow() As Int32
 
+        Dim iCalculation As Int32 = m_cExcel.ExcelApp.Calculation
         Try
             If m_cExcel.ExcelApp.ActiveSheet Is Nothing Then
                 Return 0
@@ -430,7 +434,8 @@ Partial Public Class frmExpress_Tools_For_Excel
             End If
 
             ' Screen updating and calculation are switched off so the delete does not redraw or
-            ' recalculate the sheet. The Finally block turns both back on.
+            ' recalculate the sheet. The Finally block turns screen updating back on and restores
+            ' the calculation mode the user had.
             m_cExcel.ExcelApp.ScreenUpdating = False
             m_cExcel.ExcelApp.Calculation = -4135
 
@@ -462,7 +467,7 @@ Partial Public Class frmExpress_Tools_For_Excel
             Return 0
         Finally
             m_cExcel.ExcelApp.ScreenUpdating = True
-            m_cExcel.ExcelApp.Calculation = -4105
+            m_cExcel.ExcelApp.Calculation = iCalculation
         End Try
 
     End Function
@@ -555,6 +560,7 @@ Partial Public Class frmExpress_Tools_For_Excel
     ''' </summary>
     Private Function DeleteEmptyRowsOrColumns(ByVal bRows As Boolean, ByVal bCurrentOnly As Boolean, ByVal bFromCurrent As Boolean) As Int32
 
+        Dim iCalculation As Int32 = m_cExcel.ExcelApp.Calculation
         Try
             If m_cExcel.ExcelApp.ActiveSheet Is Nothing Then
                 Return 0
@@ -592,7 +598,7 @@ Partial Public Class frmExpress_Tools_For_Excel
             Return 0
         Finally
             m_cExcel.ExcelApp.ScreenUpdating = True
-            m_cExcel.ExcelApp.Calculation = -4105
+            m_cExcel.ExcelApp.Calculation = iCalculation
         End Try
 
     End Function

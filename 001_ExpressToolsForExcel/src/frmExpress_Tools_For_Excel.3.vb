@@ -56,6 +56,7 @@ Partial Public Class frmExpress_Tools_For_Excel
                             sPrefix = sPrefix & xInput(xCharLoop)
                         Else
                             If bDecimalPlace = False Then
+                                bDecimalPlace = True
                                 sPrefix = sPrefix & xInput(xCharLoop)
                             Else
                                 sPrefix = sPrefix & xInput(xCharLoop)
@@ -77,6 +78,7 @@ Partial Public Class frmExpress_Tools_For_Excel
                             sPrefix = sPrefix & xInput(xCharLoop)
                         Else
                             If bDecimalPlace = False Then
+                                bDecimalPlace = True
                                 sPrefix = sPrefix & xInput(xCharLoop)
                             Else
                                 sPrefix = sPrefix & xInput(xCharLoop)

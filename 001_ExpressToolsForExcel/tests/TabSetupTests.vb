@@ -37,6 +37,15 @@ Public Class TabSetupTests
     End Sub
 
     <Fact>
+    Public Sub An_Empty_Protected_Sheet_Has_A1_As_Its_Bounds()
+        OpenWorkbook("sheet Sales", "protected")
+        Dim frm = ShowForm()
+        SelectTab(frm, frm.TabPage12)
+        Assert.Equal("Number of cells to search: 1", frm.lblFind_and_Color_Text__Number_Of_Cells.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub Without_Excel_Selecting_A_Tab_Changes_Nothing()
         CloseExcel()
         Dim frm = ShowForm()

@@ -87,22 +87,23 @@ namespace IoTIoP.Publish
             return dataTable;
         }
         /// <summary>
-        /// The table is stored in a shared static field before the thread starts, so a second call
-        /// before the first thread reads it replaces the table for both threads.
+        /// The table is handed to its own thread, so a second call before the first thread reads it
+        /// publishes each table once.
         /// </summary>
         public static void StartPublish(DataTable dt)
         {
             m_dtIotIoP = dt;
             Thread thrd;
             thrd = new Thread(IoTIoP_NewThread);
-            thrd.Start();
+            thrd.Start(dt);
         }
-        static void IoTIoP_NewThread()
+        static void IoTIoP_NewThread(object oDt)
         {
+            DataTable dt = (DataTable)oDt;
             // Runs exactly once, with i equal to 0.
             for (int i = 0; i<= 0; i++)
             {
-                PublishData(ref m_dtIotIoP);
+                PublishData(ref dt);
             }
         }
         /// <summary>
@@ -176,12 +177,10 @@ namespace IoTIoP.Publish
                 request.Method = "POST";
                 request.ContentType = "application/json";
                         
-                // ContentLength counts characters, which equals the byte count only because the
-                // body is written as ASCII; non-ASCII characters are written as '?', so length and
-                // bytes stay equal.
-                request.ContentLength = json.Length;
+                // The body is UTF-8 without a byte order mark, and ContentLength is its byte count.
+                request.ContentLength = Encoding.UTF8.GetByteCount(json);
  
-                var writer = new StreamWriter(request.GetRequestStream(), Encoding.ASCII);
+                var writer = new StreamWriter(request.GetRequestStream(), new UTF8Encoding(false));
                 writer.Write(json);
                 // Closing the writer finishes the request body; it must happen before GetResponse.
                 writer.Close();
@@ -237,57 +236,55 @@ namespace IoTIoP.Publish
 
                 if (logCategory.Value == LogCategory.StartProg.Value)
                 {
-                    // Write adds no line breaks, so each entry's parts run together on one line in
-                    // the file.
-                    m_streamWriter.Write("==========================================================================================");
-                    m_streamWriter.Write(Assembly.GetExecutingAssembly().GetName().Name + " ~ Ver." + Assembly.GetExecutingAssembly().GetName().Version.Major + "." + Assembly.GetExecutingAssembly().GetName().Version.Minor);
-                    m_streamWriter.Write("Log Type: Start Program");
-                    m_streamWriter.Write("User Name: " + System.Environment.UserName);
-                    m_streamWriter.Write("Machine Name: " + System.Environment.MachineName);
-                    m_streamWriter.Write("OS Version: " + System.Environment.OSVersion + ", OS SP: " + Environment.OSVersion.ServicePack + ", OS Platform: " + Environment.OSVersion.Platform.ToString() + "-bit" + ", OS Version String: " + Environment.OSVersion.VersionString.ToString());
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("------------------------------------------------------------------------------------------");
+                    m_streamWriter.WriteLine("==========================================================================================");
+                    m_streamWriter.WriteLine(Assembly.GetExecutingAssembly().GetName().Name + " ~ Ver." + Assembly.GetExecutingAssembly().GetName().Version.Major + "." + Assembly.GetExecutingAssembly().GetName().Version.Minor);
+                    m_streamWriter.WriteLine("Log Type: Start Program");
+                    m_streamWriter.WriteLine("User Name: " + System.Environment.UserName);
+                    m_streamWriter.WriteLine("Machine Name: " + System.Environment.MachineName);
+                    m_streamWriter.WriteLine("OS Version: " + System.Environment.OSVersion + ", OS SP: " + Environment.OSVersion.ServicePack + ", OS Platform: " + Environment.OSVersion.Platform.ToString() + "-bit" + ", OS Version String: " + Environment.OSVersion.VersionString.ToString());
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
                 }
                 else if (logCategory.Value == LogCategory.Min.Value)
                 {
-                    m_streamWriter.Write(sMsg);
+                    m_streamWriter.WriteLine(sMsg);
                 }
                 else if (logCategory.Value == "Exception")
                 {
-                    m_streamWriter.Write("Log Type: Exception");
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    if (stkTrace != string.Empty) m_streamWriter.Write("StackTrace: " + stkTrace);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("------------------------------------------------------------------------------------------");
+                    m_streamWriter.WriteLine("Log Type: Exception");
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    if (stkTrace != string.Empty) m_streamWriter.WriteLine("StackTrace: " + stkTrace);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
                 }
                 else if (logCategory.Value == LogCategory.Info.Value)
                 {
-                    m_streamWriter.Write("Log Type: Info");
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("------------------------------------------------------------------------------------------");
+                    m_streamWriter.WriteLine("Log Type: Info");
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
                 }
                 else if (logCategory.Value == LogCategory.Warning.Value)
                 {
-                    m_streamWriter.Write("Log Type: Warn");
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("------------------------------------------------------------------------------------------");
+                    m_streamWriter.WriteLine("Log Type: Warn");
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
                 }
                 else if (logCategory.Value == LogCategory.Trace.Value)
                 {
-                    m_streamWriter.Write("Log Type: Trace");
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("------------------------------------------------------------------------------------------");
+                    m_streamWriter.WriteLine("Log Type: Trace");
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
                 }
                 else if (logCategory.Value == LogCategory.EndProg.Value)
                 {
-                    m_streamWriter.Write("Log Type: End");
-                    if (sMsg != string.Empty) m_streamWriter.Write("Message: " + sMsg);
-                    m_streamWriter.Write("Date/Time: " + sDateTime);
-                    m_streamWriter.Write("==========================================================================================");
+                    m_streamWriter.WriteLine("Log Type: End");
+                    if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
+                    m_streamWriter.WriteLine("Date/Time: " + sDateTime);
+                    m_streamWriter.WriteLine("==========================================================================================");
                 }
                 //10 important lines. close file
                 m_streamWriter.Write("");
@@ -319,9 +316,9 @@ namespace IoTIoP.Publish
             if (bytes < 1000) return Convert.ToString(bytes) + "B";
             // Thresholds are decimal while divisors are binary, so 1000 bytes gives 0.98 before
             // "KB".
-            if (bytes < 1000000) return String.Format("{0}^{1:#0.00}", bytes / 1024.0, 2) + "KB";
-            if (bytes < 1000000000) return String.Format("{0}^{1:#0.00}", bytes / 1048576.0, 2) + "MB";
-            else return String.Format("{0}^{1:#0.00}", bytes / 1073741824.0, 2) + "GB";
+            if (bytes < 1000000) return String.Format("{0:#0.00}", bytes / 1024.0) + "KB";
+            if (bytes < 1000000000) return String.Format("{0:#0.00}", bytes / 1048576.0) + "MB";
+            else return String.Format("{0:#0.00}", bytes / 1073741824.0) + "GB";
         }
         /// <summary>
         /// String-valued category: each static property builds a fresh instance, so categories must

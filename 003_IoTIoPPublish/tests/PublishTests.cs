@@ -23,11 +23,11 @@ public class PublishTests
         return listener;
     }
 
-    static DataTable Row(object d1)
+    static DataTable Row(object d1, string dataTypeId = "Temperature")
     {
         DataTable dt = GeneralFunctions.New_dtIotIoP();
         DataRow row = dt.NewRow();
-        row["DataTypeId"] = "Temperature";
+        row["DataTypeId"] = dataTypeId;
         row["DataSubTypeId"] = "Office";
         row["DeviceId"] = "Sensor-1";
         row["DeviceVer"] = "1.0";
@@ -75,9 +75,32 @@ public class PublishTests
             for (int i = 0; i < 100 && (!File.Exists(log) || new FileInfo(log).Length == length); i++)
                 Thread.Sleep(100);
             string entry = File.ReadAllText(log).Substring((int)length);
-            Assert.Contains("Log Type: Exception", entry);
+            Assert.StartsWith("Log Type: Exception" + Environment.NewLine + "Message: ", entry);
             Assert.Contains("InvalidCastException", entry);
             Assert.False(listener.BeginGetContext(null, null).AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(1)));
+        }
+    }
+
+    [Fact]
+    public void Two_Publishes_In_A_Row_Post_Each_Table_Once()
+    {
+        using (HttpListener listener = Listen())
+        {
+            GeneralFunctions.StartPublish(Row(DateTime.Now, "Temperature"));
+            GeneralFunctions.StartPublish(Row(DateTime.Now, "Humidity"));
+
+            var posted = new System.Collections.Generic.List<string>();
+            for (int i = 0; i < 2; i++)
+            {
+                IAsyncResult waiting = listener.BeginGetContext(null, null);
+                Assert.True(waiting.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(20)));
+                HttpListenerContext context = listener.EndGetContext(waiting);
+                posted.Add(new JavaScriptSerializer().Deserialize<DataPub1Model>(new StreamReader(context.Request.InputStream).ReadToEnd()).DataTypeId);
+                context.Response.StatusCode = 201;
+                context.Response.Close();
+            }
+            posted.Sort();
+            Assert.Equal(new[] { "Humidity", "Temperature" }, posted);
         }
     }
 }

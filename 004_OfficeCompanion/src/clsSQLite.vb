@@ -51,6 +51,7 @@ Public Class clsSQLite
         Try
             connection.Open()
             connection.ChangePassword(sNewPassword)
+            connection.Close()
             ChangePassword = True
         Catch ex As SQLiteException
             connection.Close()
