@@ -305,7 +305,6 @@ Partial Public Class frmExpress_Tools_For_Excel
             ' Nothing is put on the clipboard when no image could be made. The error label already
             ' explains why.
             My.Computer.Clipboard.SetImage(bmp)
-            bmp.Dispose()
         End If
 
     End Sub
