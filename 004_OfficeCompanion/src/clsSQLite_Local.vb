@@ -37,10 +37,10 @@ Public Class clsSQLite_Local
             End If
         End Try
     End Sub
-    Public Sub CreateNewDatabaseAndTable(sSQLite_DefaultPath As String, sSQLite_DB_Name As String, f As String)
+    Public Sub CreateNewDatabaseAndTable(sSQLite_DefaultPath As String, sSQLite_DB_Name As String, sPassword As String)
         ' Day_Of_Year has no unique constraint, which is why callers check row counts for
         ' duplicates.
-        clsSQLite.CreateNewDatabaseAndTable(sSQLite_DefaultPath, sSQLite_DB_Name, f, ("CREATE TABLE Estimated_Hours ([Day_Of_Year] INTEGER, [Start_Time] TEXT, [End_Time] TEXT, [Computer_Hrs] DECIMAL(10,2), [User_Name] VARCHAR(60), [Machine_Name] VARCHAR(60), [Short_Date] TEXT, [Updt_Time] TEXT, [Updt_Pers] VARCHAR(255))"))
+        clsSQLite.CreateNewDatabaseAndTable(sSQLite_DefaultPath, sSQLite_DB_Name, sPassword, ("CREATE TABLE Estimated_Hours ([Day_Of_Year] INTEGER, [Start_Time] TEXT, [End_Time] TEXT, [Computer_Hrs] DECIMAL(10,2), [User_Name] VARCHAR(60), [Machine_Name] VARCHAR(60), [Short_Date] TEXT, [Updt_Time] TEXT, [Updt_Pers] VARCHAR(255))"))
     End Sub
 
     Public Sub Updatedata(ByRef dComputer_Hrs As Double)
