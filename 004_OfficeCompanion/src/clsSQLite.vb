@@ -276,14 +276,11 @@ Public Class clsSQLite
             Using conn As New SQLiteConnection(m_sConnectionString)
                 Using cmd As New SQLiteCommand(sSQL, conn)
                     cmd.CommandType = CommandType.Text
-                    ' The adapter takes cmd as its SelectCommand, so the parameters added through
-                    ' it are bound on cmd itself.
-                    Dim da As New SQLiteDataAdapter(cmd)
                     For Each kvp As KeyValuePair(Of String, Object) In parameters
                         If kvp.Value.ToString.Length = 0 Then
-                            da.SelectCommand.Parameters.AddWithValue("@" & kvp.Key, DBNull.Value)
+                            cmd.Parameters.AddWithValue("@" & kvp.Key, DBNull.Value)
                         Else
-                            da.SelectCommand.Parameters.AddWithValue("@" & kvp.Key, kvp.Value)
+                            cmd.Parameters.AddWithValue("@" & kvp.Key, kvp.Value)
                         End If
                     Next
                     conn.Open()

@@ -14,7 +14,7 @@ Public Class clsSQLite_Local
                 ' the first Start_Time in place. More than one row deletes every row for the day
                 ' and then throws so the handler reports it.
                 If ds.Rows.Count = 0 Then
-                    sSQL = " INSERT INTO  Estimated_Hours  (  Day_Of_Year,  Start_Time,  User_Name,  Machine_Name,  Short_Date,  Updt_Time,  Updt_Pers  ) VALUES (  " & Today.DayOfYear.ToString & ",  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  '" & System.Security.Principal.WindowsIdentity.GetCurrent().Name.ToString.Replace("'", "''") & "',  '" & Base.clsUtil.GetMachineName() & "',  '" & Base.clsUtil.Date_yyyy_MM_dd(Now) & "',  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  ''  ) "
+                    sSQL = " INSERT INTO  Estimated_Hours  (  Day_Of_Year,  Start_Time,  User_Name,  Machine_Name,  Short_Date,  Updt_Time,  Updt_Pers  ) VALUES (  " & Today.DayOfYear.ToString & ",  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  '" & System.Security.Principal.WindowsIdentity.GetCurrent().Name.Replace("'", "''") & "',  '" & Base.clsUtil.GetMachineName() & "',  '" & Base.clsUtil.Date_yyyy_MM_dd(Now) & "',  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  ''  ) "
                     Dim nRows As Integer = ExecuteNonQueryLocking(sSQL)
                     If nRows <> 1 Then
                         Throw New System.SystemException("ExecuteNonQueryLocking(sSQL) <> 1: " + sSQL)
@@ -76,7 +76,7 @@ Public Class clsSQLite_Local
             Dim ds As DataTable = GetDataTable(sSQL)
             If Not ds Is Nothing Then
                 If ds.Rows.Count = 0 Then
-                    sSQL = " INSERT INTO  Estimated_Hours  (  Day_Of_Year,  End_Time,  User_Name,  Machine_Name,  Short_Date,  Updt_Time,  Updt_Pers  ) VALUES (  " & Today.DayOfYear.ToString & ",  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  '" & System.Security.Principal.WindowsIdentity.GetCurrent().Name.ToString.Replace("'", "''") & "',  '" & Base.clsUtil.GetMachineName() & "',  '" & Base.clsUtil.Date_yyyy_MM_dd(Now) & "',  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  ''  ) "
+                    sSQL = " INSERT INTO  Estimated_Hours  (  Day_Of_Year,  End_Time,  User_Name,  Machine_Name,  Short_Date,  Updt_Time,  Updt_Pers  ) VALUES (  " & Today.DayOfYear.ToString & ",  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  '" & System.Security.Principal.WindowsIdentity.GetCurrent().Name.Replace("'", "''") & "',  '" & Base.clsUtil.GetMachineName() & "',  '" & Base.clsUtil.Date_yyyy_MM_dd(Now) & "',  '" & Base.clsUtil.Date_yyyy_MM_dd_HH_m_ss(Now) & "',  ''  ) "
                 ElseIf ds.Rows.Count = 1 Then
                     ' Only a row whose Updt_Pers is empty is updated. Otherwise 0 rows are
                     ' affected and the check below throws.
