@@ -122,7 +122,6 @@ namespace IoTIoP.Publish
                 if (string.IsNullOrEmpty(GeneralFunctions.PublishURL))
                 {
                     nXDocument.Element("configuration").Element("appSettings").Elements()
-                        .Select(add => add)
                         .ToList()
                         .ForEach(add =>
                         {
@@ -184,13 +183,13 @@ namespace IoTIoP.Publish
                 writer.Write(json);
                 // Closing the writer finishes the request body; it must happen before GetResponse.
                 writer.Close();
-                var response = request.GetResponse();
+                var response = (HttpWebResponse)request.GetResponse();
                 // Any status other than "Created" is logged as a warning but still counts as
                 // success and returns the URL. Non-success HTTP codes make GetResponse throw and
                 // reach the catch instead.
-                if (((HttpWebResponse)response).StatusDescription != "Created")
+                if (response.StatusDescription != "Created")
                 {
-                    WriteToErrorLog(GeneralFunctions.LogCategory.Warning, ((HttpWebResponse)response).StatusDescription);
+                    WriteToErrorLog(GeneralFunctions.LogCategory.Warning, response.StatusDescription);
                 }
                 var stream = response.GetResponseStream();
                 var reader = new StreamReader(stream);
@@ -241,7 +240,7 @@ namespace IoTIoP.Publish
                     m_streamWriter.WriteLine("Log Type: Start Program");
                     m_streamWriter.WriteLine("User Name: " + System.Environment.UserName);
                     m_streamWriter.WriteLine("Machine Name: " + System.Environment.MachineName);
-                    m_streamWriter.WriteLine("OS Version: " + System.Environment.OSVersion + ", OS SP: " + Environment.OSVersion.ServicePack + ", OS Platform: " + Environment.OSVersion.Platform.ToString() + "-bit" + ", OS Version String: " + Environment.OSVersion.VersionString.ToString());
+                    m_streamWriter.WriteLine("OS Version: " + System.Environment.OSVersion + ", OS SP: " + Environment.OSVersion.ServicePack + ", OS Platform: " + Environment.OSVersion.Platform + "-bit" + ", OS Version String: " + Environment.OSVersion.VersionString);
                     if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
                     m_streamWriter.WriteLine("Date/Time: " + sDateTime);
                     m_streamWriter.WriteLine("------------------------------------------------------------------------------------------");
@@ -250,7 +249,7 @@ namespace IoTIoP.Publish
                 {
                     m_streamWriter.WriteLine(sMsg);
                 }
-                else if (logCategory.Value == "Exception")
+                else if (logCategory.Value == LogCategory.Exception.Value)
                 {
                     m_streamWriter.WriteLine("Log Type: Exception");
                     if (sMsg != string.Empty) m_streamWriter.WriteLine("Message: " + sMsg);
